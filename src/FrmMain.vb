@@ -21,28 +21,30 @@ Public Class frmmain
             While Not finished
                 temp = index
                 guide = "http://www.google.com/search?q=" & keywords & "&hl=en&num=10" & "&lr=&start=" & Convert.ToString(index)
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                ' A page with no accepted href ends the loop. Any accepted href sets finished back
-                ' to False and fetches the next page.
-                finished = True
-                For i = 0 To content.Length - 1
-                    If CorrectCheck(content(i)) Then
-                        ' The label is the slice of page source between the first "href=" and the
-                        ' first "target" after this href. If either is missing, Substring throws
-                        ' and the catch silently ends this engine's scan, keeping items already
-                        ' added.
-                        Dim bufferindex As Integer = source.IndexOf(content(i))
-                        Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
-                        bufferindex = buffer.IndexOf("href=")
-                        Dim bufferindex2 As Integer = buffer.IndexOf("target")
-                        buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                        Additem("Google: " & buffer)
-                        data.Add(content(i))
-                        finished = False
-                    End If
-                Next
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    ' A page with no accepted href ends the loop. Any accepted href sets finished back
+                    ' to False and fetches the next page.
+                    finished = True
+                    For i = 0 To content.Length - 1
+                        If CorrectCheck(content(i)) Then
+                            ' The label is the slice of page source between the first "href=" and the
+                            ' first "target" after this href. If either is missing, Substring throws
+                            ' and the catch silently ends this engine's scan, keeping items already
+                            ' added.
+                            Dim bufferindex As Integer = source.IndexOf(content(i))
+                            Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = buffer.IndexOf("href=")
+                            Dim bufferindex2 As Integer = buffer.IndexOf("target")
+                            buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Additem("Google: " & buffer)
+                            data.Add(content(i))
+                            finished = False
+                        End If
+                    Next
+                End SyncLock
                 ' Google pages advance the start parameter by 1 per iteration.
                 index += 1
             End While
@@ -60,22 +62,24 @@ Public Class frmmain
             While Not finished
                 temp = index
                 guide = "http://search.yahoo.com/search?p=" & keywords & "&ei=utf-8" & "&fr=crmas&b=" & temp
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                finished = True
-                For i = 0 To content.Length - 1
-                    If CheckContains("h3 class", content(i)) Then
-                        Dim bufferindex As Integer = source.IndexOf(content(i))
-                        Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
-                        bufferindex = buffer.IndexOf("href=")
-                        Dim bufferindex2 As Integer = buffer.IndexOf("target")
-                        buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                        Additem("Yahoo: " & buffer)
-                        data.Add(content(i))
-                        finished = False
-                    End If
-                Next
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    finished = True
+                    For i = 0 To content.Length - 1
+                        If CheckContains("h3 class", content(i)) Then
+                            Dim bufferindex As Integer = source.IndexOf(content(i))
+                            Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = buffer.IndexOf("href=")
+                            Dim bufferindex2 As Integer = buffer.IndexOf("target")
+                            buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Additem("Yahoo: " & buffer)
+                            data.Add(content(i))
+                            finished = False
+                        End If
+                    Next
+                End SyncLock
                 index += 1
             End While
         Catch ex As Exception
@@ -90,29 +94,30 @@ Public Class frmmain
             Dim index = 0
             While Not finished
                 temp = index
-                guide = "http://www.bing.com/search?q=" & keywords & "&first=0&FORM=PERE" & temp
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                finished = True
-                For i = 0 To content.Length - 1
-                    If CorrectCheckBing(content(i)) Then
-                        ' The first 24 characters are dropped before the href is searched for in
-                        ' the source. An href shorter than 24 characters throws and ends the Bing
-                        ' scan.
-                        Dim temporary As String = content(i).Substring(24, content(i).Length - 24)
-                        Dim bufferindex As Integer = source.IndexOf(temporary)
-                        Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
-                        bufferindex = buffer.IndexOf("href=")
-                        Dim bufferindex2 As Integer = buffer.IndexOf("target")
-                        buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                        Additem("Bing: " & buffer)
-                        data.Add(content(i))
-                        finished = False
-                    End If
-                Next
-                ' The index grows by 25 and is appended after "FORM=PERE"; the first parameter
-                ' stays 0.
+                guide = "http://www.bing.com/search?q=" & keywords & "&first=" & temp & "&FORM=PERE"
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    finished = True
+                    For i = 0 To content.Length - 1
+                        If CorrectCheckBing(content(i)) Then
+                            ' The first 24 characters are dropped before the href is searched for in
+                            ' the source. An href shorter than 24 characters throws and ends the Bing
+                            ' scan.
+                            Dim temporary As String = content(i).Substring(24, content(i).Length - 24)
+                            Dim bufferindex As Integer = source.IndexOf(temporary)
+                            Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = buffer.IndexOf("href=")
+                            Dim bufferindex2 As Integer = buffer.IndexOf("target")
+                            buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Additem("Bing: " & buffer)
+                            data.Add(content(i))
+                            finished = False
+                        End If
+                    Next
+                End SyncLock
+                ' The first parameter grows by 25 per page, starting at 0.
                 index += 25
             End While
         Catch ex As Exception
@@ -129,30 +134,32 @@ Public Class frmmain
             While Not finished
                 temp = index
                 guide = "http://www.ask.com/web?q=" & keywords & "&page=" & Convert.ToString(temp)
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                finished = True
-                Dim lastcontent As String = String.Empty
-                For i = 0 To content.Length - 1
-                    If (CheckContains("/url?sa=t&amp", content(i))) Then
-                        ' The first 21 characters are dropped before the source search.
-                        Dim tempa As String = content(i).Substring(21, content(i).Length - 21)
-                        Dim bufferindex As Integer = source.IndexOf(tempa)
-                        tempa = source.Substring(bufferindex, source.Length - bufferindex)
-                        bufferindex = tempa.IndexOf("href=")
-                        Dim bufferindex2 As Integer = tempa.IndexOf("target")
-                        tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                        ' Only back-to-back repeats are skipped. A repeat still counts as a match,
-                        ' so it keeps the loop going.
-                        If lastcontent <> content(i) Then
-                            Additem("Ask: " & tempa)
-                            data.Add(content(i))
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    finished = True
+                    Dim lastcontent As String = String.Empty
+                    For i = 0 To content.Length - 1
+                        If (CheckContains("/url?sa=t&amp", content(i))) Then
+                            ' The first 21 characters are dropped before the source search.
+                            Dim tempa As String = content(i).Substring(21, content(i).Length - 21)
+                            Dim bufferindex As Integer = source.IndexOf(tempa)
+                            tempa = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = tempa.IndexOf("href=")
+                            Dim bufferindex2 As Integer = tempa.IndexOf("target")
+                            tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            ' Only back-to-back repeats are skipped. A repeat still counts as a match,
+                            ' so it keeps the loop going.
+                            If lastcontent <> content(i) Then
+                                Additem("Ask: " & tempa)
+                                data.Add(content(i))
+                            End If
+                            lastcontent = content(i)
+                            finished = False
                         End If
-                        lastcontent = content(i)
-                        finished = False
-                    End If
-                Next
+                    Next
+                End SyncLock
 
                 ' The page parameter grows by 10 per iteration, starting at 0.
                 index += 10
@@ -171,26 +178,28 @@ Public Class frmmain
             While Not finished
                 temp = index
                 guide = "http://search.aol.com/aol/search?enabled_terms=&s_it=keyword-history-001&s_chnl=searchbox&q=" & keywords & "&page=" & Convert.ToString(index)
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                finished = True
-                For i = 0 To content.Length - 1
-                    If CheckContains("&b=", content(i)) Then
-                        ' The first 37 characters are dropped before the source search.
-                        Dim tempa As String = content(i).Substring(37, content(i).Length - 37)
-                        Dim bufferindex As Integer = source.IndexOf(tempa)
-                        tempa = source.Substring(bufferindex, source.Length - bufferindex)
-                        bufferindex = tempa.IndexOf("href=")
-                        Dim bufferindex2 As Integer = tempa.IndexOf("target")
-                        tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                        Additem("AOL: " & tempa)
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    finished = True
+                    For i = 0 To content.Length - 1
+                        If CheckContains("&b=", content(i)) Then
+                            ' The first 37 characters are dropped before the source search.
+                            Dim tempa As String = content(i).Substring(37, content(i).Length - 37)
+                            Dim bufferindex As Integer = source.IndexOf(tempa)
+                            tempa = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = tempa.IndexOf("href=")
+                            Dim bufferindex2 As Integer = tempa.IndexOf("target")
+                            tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Additem("AOL: " & tempa)
 
-                        data.Add(content(i))
-                        finished = False
-                    End If
+                            data.Add(content(i))
+                            finished = False
+                        End If
 
-                Next
+                    Next
+                End SyncLock
                 index += 1
             End While
         Catch ex As Exception
@@ -207,24 +216,26 @@ Public Class frmmain
             While Not finished
                 temp = index
                 guide = "http://search.lycos.com/?q=" & keywords & "&qsi=" & System.Convert.ToString(index)
-                SourceLoader.LoadSource(guide)
-                Dim content() As String = SourceLoader.GetHRefs
-                Dim source As String = SourceLoader.Source
-                finished = True
-                For i = 0 To content.Length - 1
-                    ' Links containing "/web/" are kept unless they also contain "ref:query".
-                    If CheckContains("/web/", content(i)) And content(i).IndexOf("ref:query") = -1 Then
+                SyncLock SourceLoader
+                    SourceLoader.LoadSource(guide)
+                    Dim content() As String = SourceLoader.GetHRefs
+                    Dim source As String = SourceLoader.Source
+                    finished = True
+                    For i = 0 To content.Length - 1
+                        ' Links containing "/web/" are kept unless they also contain "ref:query".
+                        If CheckContains("/web/", content(i)) And content(i).IndexOf("ref:query") = -1 Then
 
-                        Dim Bufferindex As Integer = source.IndexOf(content(i))
-                        Dim Buffer As String = source.Substring(Bufferindex, source.Length - Bufferindex)
-                        Bufferindex = Buffer.IndexOf("href=")
-                        Dim Bufferindex2 As Integer = Buffer.IndexOf("target")
-                        Buffer = Buffer.Substring(Bufferindex + 1, Bufferindex2 - Bufferindex - 1)
-                        Additem("Lycos: " & Buffer)
-                        data.Add(content(i))
-                        finished = False
-                    End If
-                Next
+                            Dim Bufferindex As Integer = source.IndexOf(content(i))
+                            Dim Buffer As String = source.Substring(Bufferindex, source.Length - Bufferindex)
+                            Bufferindex = Buffer.IndexOf("href=")
+                            Dim Bufferindex2 As Integer = Buffer.IndexOf("target")
+                            Buffer = Buffer.Substring(Bufferindex + 1, Bufferindex2 - Bufferindex - 1)
+                            Additem("Lycos: " & Buffer)
+                            data.Add(content(i))
+                            finished = False
+                        End If
+                    Next
+                End SyncLock
                 index += 1
             End While
         Catch ex As Exception
