@@ -384,7 +384,7 @@ Public Class frmmain
                         pdfDocument.Close()
                     End Using
                 End Using
-                Process.Start("testPDFToHTML1.pdf")
+                If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", "testPDFToHTML1.pdf") Else Process.Start("testPDFToHTML1.pdf")
             Else
                 MsgBox("No text available")
             End If
