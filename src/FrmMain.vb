@@ -30,11 +30,11 @@ Public Class frmmain
                     finished = True
                     For i = 0 To content.Length - 1
                         If CorrectCheck(content(i)) Then
-                            ' The label is the slice of page source between the first "href=" and the
-                            ' first "target" after this href. If either is missing, Substring throws
+                            ' The label is the slice of page source from this link's "href=" to the
+                            ' first "target" after it. If either is missing, Substring throws
                             ' and the catch silently ends this engine's scan, keeping items already
                             ' added.
-                            Dim bufferindex As Integer = source.IndexOf(content(i))
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(content(i)))
                             Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
                             bufferindex = buffer.IndexOf("href=")
                             Dim bufferindex2 As Integer = buffer.IndexOf("target")
@@ -69,7 +69,7 @@ Public Class frmmain
                     finished = True
                     For i = 0 To content.Length - 1
                         If CheckContains("h3 class", content(i)) Then
-                            Dim bufferindex As Integer = source.IndexOf(content(i))
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(content(i)))
                             Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
                             bufferindex = buffer.IndexOf("href=")
                             Dim bufferindex2 As Integer = buffer.IndexOf("target")
@@ -106,7 +106,7 @@ Public Class frmmain
                             ' the source. An href shorter than 24 characters throws and ends the Bing
                             ' scan.
                             Dim temporary As String = content(i).Substring(24, content(i).Length - 24)
-                            Dim bufferindex As Integer = source.IndexOf(temporary)
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(temporary))
                             Dim buffer As String = source.Substring(bufferindex, source.Length - bufferindex)
                             bufferindex = buffer.IndexOf("href=")
                             Dim bufferindex2 As Integer = buffer.IndexOf("target")
@@ -144,7 +144,7 @@ Public Class frmmain
                         If (CheckContains("/url?sa=t&amp", content(i))) Then
                             ' The first 21 characters are dropped before the source search.
                             Dim tempa As String = content(i).Substring(21, content(i).Length - 21)
-                            Dim bufferindex As Integer = source.IndexOf(tempa)
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(tempa))
                             tempa = source.Substring(bufferindex, source.Length - bufferindex)
                             bufferindex = tempa.IndexOf("href=")
                             Dim bufferindex2 As Integer = tempa.IndexOf("target")
@@ -187,7 +187,7 @@ Public Class frmmain
                         If CheckContains("&b=", content(i)) Then
                             ' The first 37 characters are dropped before the source search.
                             Dim tempa As String = content(i).Substring(37, content(i).Length - 37)
-                            Dim bufferindex As Integer = source.IndexOf(tempa)
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(tempa))
                             tempa = source.Substring(bufferindex, source.Length - bufferindex)
                             bufferindex = tempa.IndexOf("href=")
                             Dim bufferindex2 As Integer = tempa.IndexOf("target")
@@ -225,7 +225,7 @@ Public Class frmmain
                         ' Links containing "/web/" are kept unless they also contain "ref:query".
                         If CheckContains("/web/", content(i)) And content(i).IndexOf("ref:query") = -1 Then
 
-                            Dim Bufferindex As Integer = source.IndexOf(content(i))
+                            Dim Bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(content(i)))
                             Dim Buffer As String = source.Substring(Bufferindex, source.Length - Bufferindex)
                             Bufferindex = Buffer.IndexOf("href=")
                             Dim Bufferindex2 As Integer = Buffer.IndexOf("target")
@@ -320,7 +320,7 @@ Public Class frmmain
         Me.txtbxspinned.Text = Spin(Me.txtbxspinnable.Text)
     End Sub
     Private Sub btnscrap_Click(sender As Object, e As EventArgs) Handles btnscrap.Click
-        keyword = Me.txtkeywords.Text
+        keyword = Uri.EscapeDataString(Me.txtkeywords.Text)
         ' Each engine runs on its own background thread, so the form stays responsive and the
         ' process can exit mid-scan. scrapeThread holds only the last thread started.
         scrapeThread = New Thread(New ThreadStart(AddressOf GetYahooHref))

@@ -51,11 +51,10 @@ Public Class SearchTests
         Assert.Equal(form.lstresults.Items.Count, data.Count)
         For Each engine In Engines
             For Each doc In docs
-                Dim label = engine & ": ref=""http://garden.example/" & doc & """ "
-                Dim i = form.lstresults.Items.IndexOf(label)
-                Assert.True(i >= 0, label)
+                Dim i = Enumerable.Range(0, data.Count).Single(Function(k) form.lstresults.Items(k).StartsWith(engine & ": ") AndAlso data(k).EndsWith("=http://garden.example/" & doc))
+                ' The label is sliced from the result's own link: "href=" up to its "target".
+                Assert.Equal(engine & ": ref=""" & data(i) & """ ", form.lstresults.Items(i))
                 Assert.Contains(engine.ToLower() & ".com/", data(i))
-                Assert.EndsWith("=http://garden.example/" & doc, data(i))
             Next
         Next
         form.Close()

@@ -1,7 +1,7 @@
 ' Stand-in for the six search engines that the Scrapper tab reaches (Google, Yahoo, Bing, Ask, AOL, Lycos),
 ' which can't be had here: an HTTP proxy on 127.0.0.1 (port from the command line, default 8080).
 ' It searches corpus.txt (url, title, text; tab-separated) for the keyword and serves at most 3 matches a page,
-' each result link shaped as that engine's scan accepts it, followed by a link to the document with target="_blank".
+' each an ordinary result link, shaped as that engine's scan accepts it, with target="_blank" and the document's title.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -63,8 +63,7 @@ Public Module Program
         Dim html As New StringBuilder("<html><body>" & vbLf)
         For Each line In matches.Skip(page * PageSize).Take(PageSize)
             Dim fields = line.Split(vbTab(0))
-            html.Append("<p><a href=""" & engine(4) & fields(0) & """>" & fields(1) & "</a> <a href=""" & fields(0) &
-                        """ target=""_blank"">" & fields(0) & "</a><br>" & fields(2) & "</p>" & vbLf)
+            html.Append("<p><a href=""" & engine(4) & fields(0) & """ target=""_blank"">" & fields(1) & "</a><br>" & fields(2) & "</p>" & vbLf)
         Next
         Return html.Append("</body></html>").ToString()
     End Function
