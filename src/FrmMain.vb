@@ -350,7 +350,7 @@ Public Class frmmain
         web.Navigate(data(lstresults.SelectedIndex))
     End Sub
 
-    Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmmain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Starting on about:blank keeps the browser empty until a result is picked.
         web.Navigate("about:blank")
     End Sub
