@@ -13,13 +13,11 @@ Public Class frmmain
 
     Private Sub GetGoogleHrefs()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                temp = index
                 guide = "http://www.google.com/search?q=" & keywords & "&hl=en&num=10" & "&lr=&start=" & Convert.ToString(index)
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
@@ -54,14 +52,12 @@ Public Class frmmain
     End Sub
     Private Sub GetYahooHref()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                temp = index
-                guide = "http://search.yahoo.com/search?p=" & keywords & "&ei=utf-8" & "&fr=crmas&b=" & temp
+                guide = "http://search.yahoo.com/search?p=" & keywords & "&ei=utf-8" & "&fr=crmas&b=" & index
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
                     Dim content() As String = SourceLoader.GetHRefs
@@ -87,14 +83,12 @@ Public Class frmmain
     End Sub
     Private Sub GetBingHref()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                temp = index
-                guide = "http://www.bing.com/search?q=" & keywords & "&first=" & temp & "&FORM=PERE"
+                guide = "http://www.bing.com/search?q=" & keywords & "&first=" & index & "&FORM=PERE"
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
                     Dim content() As String = SourceLoader.GetHRefs
@@ -126,14 +120,12 @@ Public Class frmmain
 
     Private Sub GetAskHref()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                temp = index
-                guide = "http://www.ask.com/web?q=" & keywords & "&page=" & Convert.ToString(temp)
+                guide = "http://www.ask.com/web?q=" & keywords & "&page=" & Convert.ToString(index)
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
                     Dim content() As String = SourceLoader.GetHRefs
@@ -170,13 +162,11 @@ Public Class frmmain
 
     Private Sub Getaolhref()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                temp = index
                 guide = "http://search.aol.com/aol/search?enabled_terms=&s_it=keyword-history-001&s_chnl=searchbox&q=" & keywords & "&page=" & Convert.ToString(index)
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
@@ -208,14 +198,12 @@ Public Class frmmain
 
     Private Sub GetLycos()
         Try
-            Dim temp As String
             Dim guide As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                temp = index
-                guide = "http://search.lycos.com/?q=" & keywords & "&qsi=" & System.Convert.ToString(index)
+                guide = "http://search.lycos.com/?q=" & keywords & "&qsi=" & Convert.ToString(index)
                 SyncLock SourceLoader
                     SourceLoader.LoadSource(guide)
                     Dim content() As String = SourceLoader.GetHRefs
@@ -359,9 +347,6 @@ Public Class frmmain
         Try
             If Me.txtpdfspinner.Text <> String.Empty Then
                 Dim bufferstring As String = Spin(txtpdfspinner.Text)
-                Dim document As New iTextSharp.text.Document(iTextSharp.text.PageSize.LETTER, 80, 50, 30, 65)
-
-                Dim reader As New IO.StringReader(bufferstring)
                 Dim pdfDocument As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4, 80, 50, 30, 65)
                 ' Every preview overwrites the same file in the working directory. Process.Start
                 ' then opens it with the default PDF handler.
@@ -403,7 +388,7 @@ Public Class frmmain
                 If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' Files are named from this prefix plus the loop counter. For example, "art"
                     ' in "C:\out" gives C:\out\art1.pdf, C:\out\art2.pdf and so on.
-                    Path = Me.FolderBrowserDialog1.SelectedPath.ToString & "\" & Me.txtpdfname.Text
+                    Path = Me.FolderBrowserDialog1.SelectedPath & "\" & Me.txtpdfname.Text
 
                     ' Non-numeric input throws here and the catch shows the message. A value of
                     ' zero or less writes no files.
@@ -413,9 +398,6 @@ Public Class frmmain
                         ' Each file gets its own spin of the template and its own spun metadata,
                         ' so the variations differ from one another.
                         Dim spunText As String = Spin(HtmlText)
-                        Dim document As New iTextSharp.text.Document(iTextSharp.text.PageSize.LETTER, 80, 50, 30, 65)
-
-                        Dim reader As New IO.StringReader(spunText)
                         Dim pdfDocument As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4, 80, 50, 30, 65)
                         ' FileMode.Create replaces existing files of the same name without asking.
                         Using fs As New IO.FileStream(Path & a.ToString & ".pdf", IO.FileMode.Create)
