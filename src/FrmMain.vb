@@ -13,14 +13,14 @@ Public Class frmmain
 
     Private Sub GetGoogleHrefs()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                guide = "http://www.google.com/search?q=" & keywords & "&hl=en&num=10" & "&lr=&start=" & Convert.ToString(index)
+                url = "http://www.google.com/search?q=" & keywords & "&hl=en&num=10" & "&lr=&start=" & Convert.ToString(index)
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     ' A page with no accepted href ends the loop. Any accepted href sets finished back
@@ -52,14 +52,14 @@ Public Class frmmain
     End Sub
     Private Sub GetYahooHref()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                guide = "http://search.yahoo.com/search?p=" & keywords & "&ei=utf-8" & "&fr=crmas&b=" & index
+                url = "http://search.yahoo.com/search?p=" & keywords & "&ei=utf-8" & "&fr=crmas&b=" & index
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     finished = True
@@ -83,14 +83,14 @@ Public Class frmmain
     End Sub
     Private Sub GetBingHref()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                guide = "http://www.bing.com/search?q=" & keywords & "&first=" & index & "&FORM=PERE"
+                url = "http://www.bing.com/search?q=" & keywords & "&first=" & index & "&FORM=PERE"
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     finished = True
@@ -120,14 +120,14 @@ Public Class frmmain
 
     Private Sub GetAskHref()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                guide = "http://www.ask.com/web?q=" & keywords & "&page=" & Convert.ToString(index)
+                url = "http://www.ask.com/web?q=" & keywords & "&page=" & Convert.ToString(index)
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     finished = True
@@ -135,16 +135,16 @@ Public Class frmmain
                     For i = 0 To content.Length - 1
                         If (CheckContains("/url?sa=t&amp", content(i))) Then
                             ' The first 21 characters are dropped before the source search.
-                            Dim tempa As String = content(i).Substring(21, content(i).Length - 21)
-                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(tempa))
-                            tempa = source.Substring(bufferindex, source.Length - bufferindex)
-                            bufferindex = tempa.IndexOf("href=")
-                            Dim bufferindex2 As Integer = tempa.IndexOf("target")
-                            tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Dim buffer As String = content(i).Substring(21, content(i).Length - 21)
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(buffer))
+                            buffer = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = buffer.IndexOf("href=")
+                            Dim bufferindex2 As Integer = buffer.IndexOf("target")
+                            buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
                             ' Only back-to-back repeats are skipped. A repeat still counts as a match,
                             ' so it keeps the loop going.
                             If lastcontent <> content(i) Then
-                                Additem("Ask: " & tempa)
+                                Additem("Ask: " & buffer)
                                 data.Add(content(i))
                             End If
                             lastcontent = content(i)
@@ -162,27 +162,27 @@ Public Class frmmain
 
     Private Sub Getaolhref()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 1
             While Not finished
-                guide = "http://search.aol.com/aol/search?enabled_terms=&s_it=keyword-history-001&s_chnl=searchbox&q=" & keywords & "&page=" & Convert.ToString(index)
+                url = "http://search.aol.com/aol/search?enabled_terms=&s_it=keyword-history-001&s_chnl=searchbox&q=" & keywords & "&page=" & Convert.ToString(index)
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     finished = True
                     For i = 0 To content.Length - 1
                         If CheckContains("&b=", content(i)) Then
                             ' The first 37 characters are dropped before the source search.
-                            Dim tempa As String = content(i).Substring(37, content(i).Length - 37)
-                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(tempa))
-                            tempa = source.Substring(bufferindex, source.Length - bufferindex)
-                            bufferindex = tempa.IndexOf("href=")
-                            Dim bufferindex2 As Integer = tempa.IndexOf("target")
-                            tempa = tempa.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
-                            Additem("AOL: " & tempa)
+                            Dim buffer As String = content(i).Substring(37, content(i).Length - 37)
+                            Dim bufferindex As Integer = source.LastIndexOf("href=", source.IndexOf(buffer))
+                            buffer = source.Substring(bufferindex, source.Length - bufferindex)
+                            bufferindex = buffer.IndexOf("href=")
+                            Dim bufferindex2 As Integer = buffer.IndexOf("target")
+                            buffer = buffer.Substring(bufferindex + 1, bufferindex2 - bufferindex - 1)
+                            Additem("AOL: " & buffer)
 
                             data.Add(content(i))
                             finished = False
@@ -198,14 +198,14 @@ Public Class frmmain
 
     Private Sub GetLycos()
         Try
-            Dim guide As String
+            Dim url As String
             Dim keywords As String = keyword
             Dim finished = False
             Dim index = 0
             While Not finished
-                guide = "http://search.lycos.com/?q=" & keywords & "&qsi=" & Convert.ToString(index)
+                url = "http://search.lycos.com/?q=" & keywords & "&qsi=" & Convert.ToString(index)
                 SyncLock SourceLoader
-                    SourceLoader.LoadSource(guide)
+                    SourceLoader.LoadSource(url)
                     Dim content() As String = SourceLoader.GetHRefs
                     Dim source As String = SourceLoader.Source
                     finished = True
@@ -346,13 +346,13 @@ Public Class frmmain
     Private Sub btnpreviewpdf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpreviewpdf.Click
         Try
             If Me.txtpdfspinner.Text <> String.Empty Then
-                Dim bufferstring As String = Spin(txtpdfspinner.Text)
+                Dim spunText As String = Spin(txtpdfspinner.Text)
                 Dim pdfDocument As New iTextSharp.text.Document(iTextSharp.text.PageSize.A4, 80, 50, 30, 65)
                 ' Every preview overwrites the same file in the working directory. Process.Start
                 ' then opens it with the default PDF handler.
                 Using fs As New IO.FileStream("testPDFToHTML1.pdf", IO.FileMode.Create)
                     iTextSharp.text.pdf.PdfWriter.GetInstance(pdfDocument, fs)
-                    Using hs As New System.IO.StringReader(bufferstring)
+                    Using hs As New System.IO.StringReader(spunText)
                         ' The spun text is parsed as simple HTML, so markup in the template
                         ' becomes PDF elements.
                         Dim elements As List(Of iTextSharp.text.IElement) = iTextSharp.text.html.simpleparser.HTMLWorker.ParseToList(hs, Nothing)
