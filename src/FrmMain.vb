@@ -284,7 +284,7 @@ Public Class frmmain
         ' three-item array.
         Return CInt(Int((Max * Rnd()) + Min))
     End Function
-    Public Function Spin(ByRef value As String) As [String]
+    Public Function Spin(ByRef value As String) As String
         ' The pattern matches only brace groups with no braces inside, and Regex.Replace makes a
         ' single pass. In "{a|{b|c}}" only "{b|c}" is resolved, and the outer braces stay in the
         ' result.
@@ -292,13 +292,13 @@ Public Class frmmain
     End Function
     Public Function SpinEvaluator(ByVal match As Match) As String
 
-        Dim matchValue As [String] = match.ToString()
+        Dim matchValue As String = match.ToString()
 
         ' The pattern requires braces, so this branch runs for every match. Splitting "{red|blue}"
         ' gives "{red" and "blue}", and the two Replace calls strip those leftover braces.
         If matchValue.Contains("{") Then
-            Dim choices As [String]() = matchValue.Split("|")
-            Dim returntext As [String] = choices(GetRandom(0, choices.Length)).Replace("{", [String].Empty).Replace("}", [String].Empty)
+            Dim choices As String() = matchValue.Split("|")
+            Dim returntext As String = choices(GetRandom(0, choices.Length)).Replace("{", String.Empty).Replace("}", String.Empty)
             Return returntext
         End If
 
